@@ -264,7 +264,6 @@ Public Class USBToken
             If InStr(Issuer, arrCAName) > 0 Then
                 Return True
             End If
-            Return True
         Next
     End Function
 End Class

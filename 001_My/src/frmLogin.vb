@@ -243,7 +243,7 @@ Public Class frmLogin
 
                     ' The login form is hidden, not closed, so it stays alive while frmMain runs.
                     Me.Hide()
-                    Dim fm As New frmMain
+                    Dim fm As frmMain = My.Forms.frmMain
                     fm.Show()
                 Else
                     lblMsg.Text = "ยกเลิกการเชื่อมต่อระบบ"

@@ -34,6 +34,7 @@ Public Class frmUploadXML
 
     Private Sub frmUploadXML_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblTotalFile.Text = total_file
+        Log = New Logger(GlobalConfig.LogPath)
 
         ' The 1-second interval starts the work after the form is shown.
         Timer1.Enabled = True
@@ -43,6 +44,7 @@ Public Class frmUploadXML
     Dim TotalError As Integer = 0
     Dim TotalOK As Integer = 0
     Private XmlFiles As New List(Of String)
+    Private XmlRows As New List(Of Integer)
     Private Sub StartUploadXML()
         ' Stop the timer before anything else so this runs once. A later tick while the worker is
         ' busy would make RunWorkerAsync throw.
@@ -94,8 +96,8 @@ Public Class frmUploadXML
             ' and is case-sensitive.
             If Not GetAndSignPDFFile(GlobalConfig.LogDestPath & XmlFiles(i).Replace(".xml", ".signed.xml")) Then
                 TotalError = TotalError + 1
-                GridData.Rows(i).Cells(2).Value = "Error"
-                GridData.Rows(i).DefaultCellStyle.ForeColor = Color.Red
+                GridData.Rows(XmlRows(i)).Cells(2).Value = "Error"
+                GridData.Rows(XmlRows(i)).DefaultCellStyle.ForeColor = Color.Red
                 Try
                     File.Move(GlobalConfig.LogTargetSentPath & XmlFiles(i), GlobalConfig.LogTargetErrorPath & XmlFiles(i))
                 Catch ex As Exception
@@ -103,7 +105,7 @@ Public Class frmUploadXML
                 End Try
             Else
                 UploadSignXMLFile(GlobalConfig.LogDestPath & XmlFiles(i).Replace(".xml", ".signed.xml"))
-                GridData.Rows(i).Cells(2).Value = "Success"
+                GridData.Rows(XmlRows(i)).Cells(2).Value = "Success"
             End If
         Next
     End Sub
@@ -125,6 +127,7 @@ Public Class frmUploadXML
                 If schema = "" Then
                     row.Cells(2).Value = "OK: File attach, Schema valid."
                     XmlFiles.Add(row.Cells(1).Value)
+                    XmlRows.Add(row.Index)
                     i = i + 1
                 Else
                     row.Cells(2).Value = "Error: " & schema & ", File attach valid."
@@ -460,6 +463,9 @@ Public Class frmUploadXML
         lblStatus.Text = "ส่งไฟล์เสร็จเรียบร้อยแล้ว"
         lblOK.Text = TotalOK
         lblError.Text = TotalError
+        For Each row As DataGridViewRow In GridData.Rows
+            Log.Write(row.Cells(1).Value & ControlChars.Tab & row.Cells(2).Value)
+        Next
         If TotalError > 0 Then
             If TotalOK > 0 Then
                 MsgBox("ทำงานเสร็จเรียบร้อยแล้ว จำนวนที่ส่งได้ = " & TotalOK.ToString & " รายการ " & "/ส่งไม่ได้ = " & TotalError.ToString & " รายการ", MsgBoxStyle.Exclamation, "")

@@ -40,7 +40,7 @@ Public Class frmViewSignXML
 
     Public Function VerifyXmlFile(ByVal Name As String) As Boolean
         If Name Is Nothing Then Throw New ArgumentNullException("Name")
-        Dim xmlDocument As New Xml.XmlDocument()
+        Dim xmlDocument As New System.Xml.XmlDocument()
         xmlDocument.PreserveWhitespace = True
         xmlDocument.XmlResolver = Nothing
         xmlDocument.Load(Name)
@@ -74,7 +74,7 @@ Public Class frmViewSignXML
         If Key Is Nothing Then Throw New ArgumentNullException("Key")
 
         ' Create a new XML document.
-        Dim xmlDocument As New Xml.XmlDocument()
+        Dim xmlDocument As New System.Xml.XmlDocument()
         xmlDocument.PreserveWhitespace = True ' = VB Default False
         Dim xmlReader As New XmlTextReader(FileName)
         xmlReader.XmlResolver = Nothing
@@ -100,10 +100,10 @@ Public Class frmViewSignXML
         ' Compute the signature.
         xmlSignature.ComputeSignature()
         ' Get the XML representation of the signature and save it to an XmlElement object.
-        Dim xmlDigitalSignature As Xml.XmlElement = xmlSignature.GetXml()
+        Dim xmlDigitalSignature As System.Xml.XmlElement = xmlSignature.GetXml()
         ' Append the element to the XML document.
         xmlDocument.DocumentElement.AppendChild(xmlDocument.ImportNode(xmlDigitalSignature, True))
-        If TypeOf xmlDocument.FirstChild Is Xml.XmlDeclaration Then
+        If TypeOf xmlDocument.FirstChild Is System.Xml.XmlDeclaration Then
             xmlDocument.RemoveChild(xmlDocument.FirstChild)
         End If
         ' Save the signed XML document to a file specified

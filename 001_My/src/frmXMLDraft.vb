@@ -22,7 +22,7 @@ Public Class frmXMLDraft
         _hashTable = Nothing
         _UserLogStatus = 0
         _CancelLogin = False
-        Company_TaxNo = GlobalConfig.TaxId2
+        Company_TaxNo = GlobalConfig.TaxId
         LoadHeaderListAll()
     End Sub
 
@@ -83,7 +83,7 @@ Public Class frmXMLDraft
 
         Dim _webservice As New BackgroundWorkerService.XmlDataServiceCO
         Try
-
+            dSet = _webservice.LoadDraftListAll(Company_Code, GetYMDDate(dtpDate.Value), GetYMDDate(dtpDate.Value.AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
         Catch ex As Exception
             ' Status 3 tells RunWorkerCompleted to show the connection-failure message rather than
             ' the plain cancelled text.
@@ -200,15 +200,15 @@ Public Class frmXMLDraft
             If e.RowIndex > -1 Then
                 Dim _webservice As New BackgroundWorkerService.XmlDataServiceCO
 
-                ' Column indexes count the checkbox and image columns, so index 2 is the column
-                ' bound to FORM_NAME. That value is the lookup key passed to GetResultMsgError.
-                Dim dSet As DataSet = _webservice.GetResultMsgError(GridData.Rows(e.RowIndex).Cells(2).Value.ToString())
+                ' Column indexes count the checkbox and image columns, so index 3 is the column
+                ' bound to invh_run_auto. That value is the lookup key passed to GetResultMsgError.
+                Dim dSet As DataSet = _webservice.GetResultMsgError(GridData.Rows(e.RowIndex).Cells(3).Value.ToString())
 
                 ' Only the first returned error row is shown. An empty table falls back to the
                 ' values already in the grid row.
                 If dSet.Tables(0).Rows.Count > 0 Then
                     Dim strs1 As String
-                    strs1 = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(2).Value.ToString() & vbCrLf
+                    strs1 = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(3).Value.ToString() & vbCrLf
                     strs1 += dSet.Tables(0).Rows(0)("checking_by_desc").ToString() & vbCrLf
                     strs1 += "รหัส: " & dSet.Tables(0).Rows(0)("error_code").ToString() & vbCrLf
                     strs1 += "ผลการตรวจ: " & dSet.Tables(0).Rows(0)("error_message").ToString() & vbCrLf
@@ -216,8 +216,8 @@ Public Class frmXMLDraft
                     MsgBox(strs1, MsgBoxStyle.Information, "สถานะข้อมูลที่ไม่ผ่านการตรวจสอบ")
                 Else
                     Dim strs1 As String
-                    strs1 = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(2).Value.ToString() & vbCrLf
-                    strs1 += GridData.Rows(e.RowIndex).Cells(7).Value.ToString() & vbCrLf
+                    strs1 = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(3).Value.ToString() & vbCrLf
+                    strs1 += GridData.Rows(e.RowIndex).Cells(9).Value.ToString() & vbCrLf
                     MsgBox(strs1, MsgBoxStyle.Information, "สถานะ")
                 End If
 
@@ -225,6 +225,18 @@ Public Class frmXMLDraft
         Catch ex As Exception
         End Try
         
+    End Sub
+
+    ''' <summary>
+    ''' The view column (Column1) opens the draft's report page for the row's reference and form.
+    ''' </summary>
+    Private Sub GridData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridData.CellContentClick
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex = Column1.Index Then
+            Dim frm As New frmDraft
+            frm.RefID = GridData.Rows(e.RowIndex).Cells(3).Value.ToString()
+            frm.FormType = GridData.Rows(e.RowIndex).Cells(2).Value.ToString()
+            frm.ShowDialog()
+        End If
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

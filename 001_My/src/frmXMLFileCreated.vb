@@ -305,7 +305,7 @@ Public Class frmXMLFileCreated
         If e.RowIndex >= 0 Then
             ' Column 1 is the view-image column. Cell 6 holds the root name used as FormType.
             If GridData.CurrentCell.ColumnIndex = 1 Then
-                Dim frmView As New frmPreview
+                Dim frmView As New frmPreview2
                 frmView.FormType = GridData.Rows(e.RowIndex).Cells(6).Value
                 frmView.XmlFilename = XMLPath & GridData.Rows(e.RowIndex).Cells(4).Value
                 frmView.ShowDialog()

@@ -232,4 +232,61 @@ Namespace BackgroundWorkerService
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5483")>  _
     Public Delegate Sub GetUserSignatureImageCompletedEventHandler(ByVal sender As Object, ByVal e As GetUserSignatureImageCompletedEventArgs)
     
+    '''<remarks/>
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="XmlDataServiceCOSoap", [Namespace]:="http://tempuri.org/")>  _
+    Partial Public Class XmlDataServiceCO
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Sub New()
+            MyBase.New
+            Me.Url = Global.My.MySettings.Default.SignXML_BackgroundWorkerService1_RemoteService
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/RegLoginXmlDSCO", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function RegLoginXmlDSCO(ByVal username As String, ByVal password As String) As System.Data.DataTable
+            Dim results() As Object = Me.Invoke("RegLoginXmlDSCO", New Object() {username, password})
+            Return CType(results(0),System.Data.DataTable)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/CheckUpdate", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function CheckUpdate(ByVal version As String) As String
+            Dim results() As Object = Me.Invoke("CheckUpdate", New Object() {version})
+            Return CType(results(0),String)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/UploadFileDS", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function UploadFileDS(<System.Xml.Serialization.XmlElementAttribute(DataType:="base64Binary")> ByVal data() As Byte, ByVal fileName As String, ByVal companyTaxno As String, ByVal fileType As Integer, ByVal un As String, ByVal pw As String) As String
+            Dim results() As Object = Me.Invoke("UploadFileDS", New Object() {data, fileName, companyTaxno, fileType, un, pw})
+            Return CType(results(0),String)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/LoadHeaderListAll", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function LoadHeaderListAll(ByVal taxno As String, ByVal fromDate As String, ByVal toDate As String, ByVal un As String, ByVal pw As String) As System.Data.DataSet
+            Dim results() As Object = Me.Invoke("LoadHeaderListAll", New Object() {taxno, fromDate, toDate, un, pw})
+            Return CType(results(0),System.Data.DataSet)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/LoadDraftListAll", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function LoadDraftListAll(ByVal taxno As String, ByVal fromDate As String, ByVal toDate As String, ByVal un As String, ByVal pw As String) As System.Data.DataSet
+            Dim results() As Object = Me.Invoke("LoadDraftListAll", New Object() {taxno, fromDate, toDate, un, pw})
+            Return CType(results(0),System.Data.DataSet)
+        End Function
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/GetResultMsgError", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function GetResultMsgError(ByVal reference As String) As System.Data.DataSet
+            Dim results() As Object = Me.Invoke("GetResultMsgError", New Object() {reference})
+            Return CType(results(0),System.Data.DataSet)
+        End Function
+    End Class
+    
 End Namespace
+
