@@ -44,6 +44,14 @@ Public Class GlobalConfig
     End Function
 
     ''' <summary>
+    ''' Makes Proxy.CustomProxy the default web proxy when the config enables it. Mono ignores the
+    ''' module element of system.net/defaultProxy, so the program's start calls this.
+    ''' </summary>
+    Public Shared Sub ApplyProxyServer()
+        If IsUseProxyServer() Then System.Net.WebRequest.DefaultWebProxy = New Proxy.CustomProxy()
+    End Sub
+
+    ''' <summary>
     ''' Writes the default proxy's enabled flag to the exe's config; False when it was not saved.
     ''' </summary>
     Public Shared Function EnableProxyServer(ByVal flag As Boolean) As Boolean

@@ -49,16 +49,16 @@ Public Class frmSchemaValidate
                 txtMsg.Text = "ค้นพบไฟล์ข้อมูล xml ในโฟลเดอร์ " & txtXmlPath.Text & " ทั้งหมด = " & aryFi.Length.ToString & vbCrLf & _
                     "======================================" & vbCrLf
                 For i As Integer = 0 To aryFi.Length - 1
-                    SourceFile = txtXmlPath.Text & "\" & aryFi.GetValue(i).ToString
+                    SourceFile = txtXmlPath.Text & "\" & aryFi(i).Name
                     ' This collapses the doubled separator when the folder already ends in "\",
                     ' e.g. "C:\xml\" gives "C:\xml\\a.xml", then "C:\xml\a.xml".
                     SourceFile = SourceFile.Replace("\\", "\")
 
                     If IsSchemaValidate(SourceFile) = True Then
-                        txtMsg.Text &= aryFi.GetValue(i).ToString & "........... VALID" & vbCrLf
+                        txtMsg.Text &= aryFi(i).Name & "........... VALID" & vbCrLf
                         cn_valid += 1
                     Else
-                        txtMsg.Text &= aryFi.GetValue(i).ToString & "........... ERROR: INVALID" & vbCrLf
+                        txtMsg.Text &= aryFi(i).Name & "........... ERROR: INVALID" & vbCrLf
                         cn_invalid += 1
                     End If
                 Next
@@ -163,7 +163,7 @@ Public Class frmSchemaValidate
                 txtMsg.Text = "ค้นพบไฟล์ข้อมูล xml ในโฟลเดอร์ " & txtXmlPath.Text & " ทั้งหมด = " & aryFi.Length.ToString & vbCrLf & _
                     "======================================" & vbCrLf
                 For i As Integer = 0 To aryFi.Length - 1
-                    txtMsg.Text &= aryFi.GetValue(i).ToString & vbCrLf
+                    txtMsg.Text &= aryFi(i).Name & vbCrLf
                 Next
                 btnValidate.Enabled = True
             Else

@@ -248,7 +248,6 @@ Partial Class frmXMLFileCreated
         Me.Column6.Name = "Column6"
         Me.Column6.ReadOnly = True
         Me.Column6.ToolTipText = "View"
-        Me.Column6.Visible = False
         Me.Column6.Width = 30
         '
         'Column3

@@ -80,14 +80,14 @@ Public Class frmXMLFileCreated
 
                     ' GetFormInfo reports its own errors, so a file that cannot be read still gets
                     ' a row with empty cells.
-                    strArr = GetFormInfo(ifile.GetValue(i).ToString)
+                    strArr = GetFormInfo(ifile(i).Name)
 
                     GridData.Rows.Add()
                     ' Cells go by position: 2 form name, 3 invoices, 4 file name, 5 date, 6 hidden
                     ' root name, 7 card ID. Reordering the designer columns shifts these.
                     GridData.Rows(i).Cells(2).Value = strArr(0)
                     GridData.Rows(i).Cells(3).Value = strArr(1)
-                    GridData.Rows(i).Cells(4).Value = ifile.GetValue(i).ToString
+                    GridData.Rows(i).Cells(4).Value = ifile(i).Name
                     GridData.Rows(i).Cells(5).Value = strArr(3)
                     GridData.Rows(i).Cells(6).Value = strArr(4)
                     GridData.Rows(i).Cells(7).Value = strArr(5)

@@ -8,6 +8,7 @@ Imports System.IO
 Imports System.Security.Cryptography.Xml
 Imports System.ServiceModel
 Imports System.Xml
+Imports System.Xml.Serialization
 Imports Microsoft.AspNetCore.Builder
 Imports Microsoft.AspNetCore.Hosting
 Imports Microsoft.Extensions.Configuration
@@ -17,12 +18,13 @@ Imports SoapCore
 
 <ServiceContract(Namespace:="http://tempuri.org/")>
 Public Interface IXmlDataServiceCO
+    ' DataSet carries its own XmlRoot, so its results are named as the .asmx client expects.
     <OperationContract> Function RegLoginXmlDSCO(username As String, password As String) As DataTable
     <OperationContract> Function CheckUpdate(version As String) As String
     <OperationContract> Function UploadFileDS(data As Byte(), fileName As String, companyTaxno As String, fileType As Integer, un As String, pw As String) As String
-    <OperationContract> Function LoadHeaderListAll(taxno As String, fromDate As String, toDate As String, un As String, pw As String) As DataSet
-    <OperationContract> Function LoadDraftListAll(taxno As String, fromDate As String, toDate As String, un As String, pw As String) As DataSet
-    <OperationContract> Function GetResultMsgError(reference As String) As DataSet
+    <OperationContract> Function LoadHeaderListAll(taxno As String, fromDate As String, toDate As String, un As String, pw As String) As <XmlElement("LoadHeaderListAllResult")> DataSet
+    <OperationContract> Function LoadDraftListAll(taxno As String, fromDate As String, toDate As String, un As String, pw As String) As <XmlElement("LoadDraftListAllResult")> DataSet
+    <OperationContract> Function GetResultMsgError(reference As String) As <XmlElement("GetResultMsgErrorResult")> DataSet
 End Interface
 
 Public Class XmlDataServiceCO
