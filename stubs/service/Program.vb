@@ -1,4 +1,5 @@
-' Stand-in for the program's SOAP web service (XmlDataServiceCO), run on 127.0.0.1. SoapCore
+' Stand-in for the program's SOAP web service (XmlDataServiceCO), run on 127.0.0.1 (and the other
+' loopback addresses that the Hosts setting adds). SoapCore
 ' answers the .asmx client; the work behind each operation is done here from its input: users
 ' from users.csv, uploads stored under DataPath, one header row per signed XML, and an error
 ' record when its signature does not verify. It also serves the XSD schemas under /Schema/.
@@ -157,7 +158,7 @@ Module Program
     Sub Main(args As String())
         Dim builder = WebApplication.CreateBuilder(New WebApplicationOptions With {.Args = args, .ContentRootPath = AppContext.BaseDirectory})
         XmlDataServiceCO.Settings = builder.Configuration
-        builder.WebHost.UseUrls("http://127.0.0.1:" & builder.Configuration("Port"))
+        builder.WebHost.UseUrls(builder.Configuration("Hosts").Split(";"c).Select(Function(h) "http://" & h & ":" & builder.Configuration("Port")).ToArray())
         builder.Services.AddSoapCore()
         builder.Services.AddSingleton(Of XmlDataServiceCO)()
         Dim app = builder.Build()

@@ -69,11 +69,16 @@ Public Module Ui
     Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."))
     Private service As Process
 
-    ''' <summary>Starts the service stand-in on the port that the config names, once.</summary>
-    Public Sub StartService()
+    ''' <summary>
+    ''' Starts the service stand-in on the port that the config names (also on 127.0.0.2, for the
+    ''' proxy), once; with settings, anew.
+    ''' </summary>
+    Public Sub StartService(ByVal ParamArray settings As String())
+        If settings.Length > 0 Then StopService()
         If service IsNot Nothing AndAlso Not service.HasExited Then Return
         If Listening() Then Return
-        service = Process.Start(New ProcessStartInfo("dotnet", """" & Path.Combine(Root, "stubs", "service", "bin", "Debug", "net10.0", "ServiceStub.dll") & """") With {.UseShellExecute = False})
+        Dim dll As String = Path.Combine(Root, "stubs", "service", "bin", "Debug", "net10.0", "ServiceStub.dll")
+        service = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """" & " --Hosts=127.0.0.1;127.0.0.2 " & String.Join(" ", settings)) With {.UseShellExecute = False})
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() StopService()
         Pump(AddressOf Listening, 30)
     End Sub
@@ -97,9 +102,9 @@ Public Module Ui
     ''' Signs in through a new login window as the user would (Enter in the password box); answers
     ''' whether the main window opened.
     ''' </summary>
-    Public Function SignIn(ByVal user As String, ByVal password As String, Optional ByVal dialogs As Dialogs = Nothing) As Boolean
+    Public Function SignIn(ByVal user As String, ByVal password As String, Optional ByVal dialogs As Dialogs = Nothing, Optional ByVal login As frmLogin = Nothing) As Boolean
+        If login Is Nothing Then login = New frmLogin
         StartService()
-        Dim login As New frmLogin
         login.Show()
         login.txtUsername.Text = user
         login.txtPassword.Text = password
@@ -109,6 +114,10 @@ Public Module Ui
         Pump(Function() Not login.Visible OrElse (dialogs IsNot Nothing AndAlso dialogs.Count() > seen) OrElse login.btnStart.Enabled)
         Pump(Function() Not login.Visible OrElse (dialogs IsNot Nothing AndAlso dialogs.Count() > seen), 3)
         Return Not login.Visible
+    End Function
+
+    Public Function MainWindow() As frmMain
+        Return Application.OpenForms.OfType(Of frmMain).Single()
     End Function
 
     ''' <summary>Makes a fresh XML folder from the named files in tests/data, with the six derived folders.</summary>
