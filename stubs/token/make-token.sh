@@ -5,7 +5,8 @@
 # Usage: make-token.sh [tax number]   (default: the stand-in service's registered company)
 set -euo pipefail
 TAXID="${1:-0105551234567}"
-if certmgr -list -c My 2>/dev/null | grep -q "TAX ID:$TAXID"; then exit 0; fi
+listed=$(certmgr -list -c My 2>/dev/null || true)
+if grep -q "TAX ID:$TAXID" <<<"$listed"; then exit 0; fi
 work=$(mktemp -d); trap 'rm -rf "$work"' EXIT
 cd "$work"
 openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/C=TH/O=CAT/CN=Test CA" \

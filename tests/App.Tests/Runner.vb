@@ -27,6 +27,15 @@ Public Module Runner
             End Using
         Next
         Console.WriteLine(String.Format("{0} passed, {1} failed", Passed, Failed))
-        Return If(Failed = 0 AndAlso Passed > 0, 0, 1)
+        StopService()
+        Console.Out.Flush()
+        ' Mono's WinForms finalizers can throw at shutdown (a disposed font), which would replace this
+        ' exit code, so the process ends here.
+        _exit(If(Failed = 0 AndAlso Passed > 0, 0, 1))
+        Return 1
     End Function
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Sub _exit(ByVal status As Integer)
+    End Sub
 End Module

@@ -79,7 +79,6 @@ Public Module Ui
         If Listening() Then Return
         Dim dll As String = Path.Combine(Root, "stubs", "service", "bin", "Debug", "net10.0", "ServiceStub.dll")
         service = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """" & " --Hosts=127.0.0.1;127.0.0.2 " & String.Join(" ", settings)) With {.UseShellExecute = False})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() StopService()
         Pump(AddressOf Listening, 30)
     End Sub
 

@@ -1,0 +1,15 @@
+#!/usr/bin/env bash
+# Starts the program as a user does: builds it, starts the service stand-in, puts the test token
+# certificate into the store, and runs App.exe under Mono (under Xvfb when there is no display).
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build 001_My/src/App.vbproj -nologo -v q
+dotnet build stubs/service/ServiceStub.vbproj -nologo -v q
+bash stubs/token/make-token.sh
+dotnet stubs/service/bin/Debug/net10.0/ServiceStub.dll "$@" &
+service=$!
+trap 'kill $service 2>/dev/null' EXIT
+for _ in $(seq 60); do (exec 3<>/dev/tcp/127.0.0.1/8731) 2>/dev/null && break; sleep 0.5; done
+export MONO_IOMAP=all
+cd 001_My/src/bin/Debug/net48
+if [ -n "${DISPLAY:-}" ]; then mono App.exe; else xvfb-run -a -s "-screen 0 1280x800x24" mono App.exe; fi
