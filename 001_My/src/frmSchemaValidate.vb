@@ -20,8 +20,9 @@ Public Class frmSchemaValidate
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' The form has no control box, so this button is the only way to close it.
-        Me.Hide()
+        ' The form has no control box, so this button is the only way to close it. Close, not Hide,
+        ' ends its ShowDialog under Mono too.
+        Me.Close()
         Me.Dispose()
     End Sub
 

@@ -48,12 +48,14 @@ Public Class SchemaTests
                                     check.btnValidate.PerformClick()
                                     valid = check.lblTotalValid.Text
                                     invalid = check.lblTotalInvalid.Text
-                                    Return True
+                                    check.Button2.PerformClick()
+                                    Return False
                                 End Function
             Dim screen As New frmConfig
             screen.ShowForm(Nothing)
             screen.Button2.PerformClick()
             Assert.Equal({"1", "1"}, {valid, invalid})
+            Assert.True(screen.CanFocus)
             Assert.Contains("form1_invalid.xml", dialogs.All())
             screen.Close()
         End Using
