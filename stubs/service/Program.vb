@@ -78,7 +78,7 @@ Public Class XmlDataServiceCO
     Public Function UploadFileDS(data As Byte(), fileName As String, companyTaxno As String, fileType As Integer, un As String, pw As String) As String Implements IXmlDataServiceCO.UploadFileDS
         Dim f = FindUser(un, pw)
         If f Is Nothing OrElse f(2) <> companyTaxno Then Return "รหัสผู้ใช้หรือรหัสผ่านไม่ถูกต้อง"
-        Dim folder = Path.Combine(Settings("DataPath"), companyTaxno)
+        Dim folder = Path.Combine(AppContext.BaseDirectory, Settings("DataPath"), companyTaxno)
         Directory.CreateDirectory(folder)
         File.WriteAllBytes(Path.Combine(folder, Path.GetFileName(fileName)), data)
         If fileType <> 1 Then Return "OK"

@@ -55,4 +55,61 @@ Public Class ProxyTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ProxyRefusalAtSignInOpensTheProxySettings()
+        StartService()
+        ' A proxy that reads each request and refuses it with 407.
+        Dim listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim refuse As New Threading.Thread(Sub()
+                                                Try
+                                                    Using client As Sockets.TcpClient = listener.AcceptTcpClient(), stream As Sockets.NetworkStream = client.GetStream()
+                                                        Dim reader As New StreamReader(stream)
+                                                        Dim length As Integer = 0, line As String = reader.ReadLine()
+                                                        While line <> ""
+                                                            If line.StartsWith("Content-Length:", StringComparison.OrdinalIgnoreCase) Then length = CInt(line.Substring(15))
+                                                            line = reader.ReadLine()
+                                                        End While
+                                                        reader.ReadBlock(New Char(length - 1) {}, 0, length)
+                                                        Dim reply As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 407 Proxy Authentication Required" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+                                                        stream.Write(reply, 0, reply.Length)
+                                                    End Using
+                                                Catch ex As Exception
+                                                End Try
+                                            End Sub) With {.IsBackground = True}
+        refuse.Start()
+        Dim before As IWebProxy = WebRequest.DefaultWebProxy
+        Using dialogs As New Dialogs
+            Try
+                WebRequest.DefaultWebProxy = New RefusingProxy With {.Address = New Uri("http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port)}
+                Dim settingsOpened As Boolean = False
+                dialogs.CloseWhen = Function(f)
+                                        settingsOpened = settingsOpened OrElse TypeOf f Is frmProxy
+                                        Return TypeOf f Is frmProxy
+                                    End Function
+                Assert.False(SignIn("demo", "demo123", dialogs))
+                Assert.True(Pump(Function() settingsOpened), dialogs.All())
+                Assert.Contains("(407)", dialogs.All())
+            Finally
+                WebRequest.DefaultWebProxy = before
+                listener.Stop()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Sends every request, loopback too, to the refusing proxy.</summary>
+    Private Class RefusingProxy
+        Implements IWebProxy
+        Public Address As Uri
+        Public Property Credentials As ICredentials Implements IWebProxy.Credentials
+
+        Public Function GetProxy(ByVal destination As Uri) As Uri Implements IWebProxy.GetProxy
+            Return Address
+        End Function
+
+        Public Function IsBypassed(ByVal host As Uri) As Boolean Implements IWebProxy.IsBypassed
+            Return False
+        End Function
+    End Class
 End Class

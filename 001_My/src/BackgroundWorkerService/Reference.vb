@@ -245,6 +245,17 @@ Namespace BackgroundWorkerService
             Me.Url = Global.My.MySettings.Default.SignXML_BackgroundWorkerService1_RemoteService
         End Sub
         
+        '''<remarks>Mono's client reports a refused request without its status, so a proxy's 407 is raised
+        ''' with the message that names it, which the login window looks for.</remarks>
+        Protected Overrides Function GetWebResponse(ByVal request As System.Net.WebRequest) As System.Net.WebResponse
+            Dim response As System.Net.WebResponse = MyBase.GetWebResponse(request)
+            Dim http As System.Net.HttpWebResponse = TryCast(response, System.Net.HttpWebResponse)
+            If http IsNot Nothing AndAlso http.StatusCode = System.Net.HttpStatusCode.ProxyAuthenticationRequired Then
+                Throw New InvalidOperationException("(407) " & http.StatusDescription)
+            End If
+            Return response
+        End Function
+        
         '''<remarks/>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/RegLoginXmlDSCO", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function RegLoginXmlDSCO(ByVal username As String, ByVal password As String) As System.Data.DataTable
