@@ -169,11 +169,19 @@ Public Class StartTests
     <Fact>
     Public Sub ProgramStartsAtTheLoginWindow()
         Dim info As New ProcessStartInfo("mono", """" & Path.Combine(Root, "001_My", "src", "bin", "Debug", "net48", "App.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True}
-        Using program As Process = Process.Start(info)
-            Threading.Thread.Sleep(8000)
-            Dim running As Boolean = Not program.HasExited
-            If running Then program.Kill()
-            Assert.True(running, program.StandardError.ReadToEnd())
-        End Using
+        ' Now and then Mono cannot open the X display just after another client has gone; that
+        ' start is tried once more.
+        For attempt As Integer = 1 To 2
+            Using program As Process = Process.Start(info)
+                Threading.Thread.Sleep(8000)
+                Dim running As Boolean = Not program.HasExited
+                If running Then program.Kill()
+                Dim errors As String = program.StandardError.ReadToEnd()
+                If running OrElse attempt = 2 OrElse Not errors.Contains("Could not open display") Then
+                    Assert.True(running, errors)
+                    Return
+                End If
+            End Using
+        Next
     End Sub
 End Class
