@@ -5,8 +5,7 @@ Public Class ConfigTests
     Public Sub SavesTheFoldersDerivedFromTheXmlFolder()
         Using dialogs As New Dialogs
             Assert.True(SignIn("demo", "demo123", dialogs), dialogs.All())
-            Dim folder As String = Path.Combine(Path.GetTempPath(), "apptests-" & Guid.NewGuid().ToString("N"))
-            Directory.CreateDirectory(folder)
+            Dim folder As String = NewTempFolder()
             Dim screen As New frmConfig
             screen.ShowForm(Nothing)
             Assert.StartsWith("SerialNo.: ", screen.txtTokenInfo.Text)

@@ -28,6 +28,9 @@ Public Module Runner
         Next
         Console.WriteLine(String.Format("{0} passed, {1} failed", Passed, Failed))
         StopService()
+        For Each folder As String In TempFolders
+            Directory.Delete(folder, True)
+        Next
         Console.Out.Flush()
         ' Mono's WinForms finalizers can throw at shutdown (a disposed font), which would replace this
         ' exit code, so the process ends here.

@@ -119,10 +119,19 @@ Public Module Ui
         Return Application.OpenForms.OfType(Of frmMain).Single()
     End Function
 
+    ''' <summary>The temporary folders that the tests made; the runner deletes them at the end.</summary>
+    Public ReadOnly TempFolders As New List(Of String)
+
+    Public Function NewTempFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "apptests-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        TempFolders.Add(folder)
+        Return folder
+    End Function
+
     ''' <summary>Makes a fresh XML folder from the named files in tests/data, with the six derived folders.</summary>
     Public Function MakeXmlFolder(ByVal ParamArray files As String()) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "apptests-" & Guid.NewGuid().ToString("N")) & "/"
-        Directory.CreateDirectory(folder)
+        Dim folder As String = NewTempFolder() & "/"
         For Each f As String In files
             File.Copy(Path.Combine(Root, "tests", "data", f), folder & f)
         Next
