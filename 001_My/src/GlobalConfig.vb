@@ -29,7 +29,7 @@ Public Class GlobalConfig
     ''' </summary>
     Public Shared ReadOnly Property isValidCert() As Boolean
         Get
-            Dim cert As System.Security.Cryptography.X509Certificates.X509Certificate2 = New Certificate().GetCertByTaxId(TaxId)
+            Dim cert As System.Security.Cryptography.X509Certificates.X509Certificate2 = USBToken.GetUSBTokenCertificate(TaxId)
             Return cert IsNot Nothing AndAlso USBToken.IsExpired(cert.NotAfter)
         End Get
     End Property

@@ -119,11 +119,16 @@ Public Class XmlDataServiceCO
     Public Shared Function Rows(taxno As String, fromDate As String, toDate As String, draftsOnly As Boolean) As DataSet
         Dim first = DateTime.ParseExact(fromDate, "yyyyMMdd", CultureInfo.InvariantCulture)
         Dim last = DateTime.ParseExact(toDate, "yyyyMMdd", CultureInfo.InvariantCulture)
-        Dim result = Headers.Clone()
+        Return Selected(Headers, Function(row) row("company_taxno") = taxno AndAlso row("SENT_DATE") >= first AndAlso row("SENT_DATE") < last AndAlso
+                                               (Not draftsOnly OrElse Not row("DESCRIPTION").ToString().StartsWith(Failed)))
+    End Function
+
+    ' A DataSet holding a copy of the table's rows that keep answers True for.
+    Private Shared Function Selected(table As DataTable, keep As Func(Of DataRow, Boolean)) As DataSet
+        Dim result = table.Clone()
         SyncLock Lock
-            For Each row As DataRow In Headers.Rows
-                If row("company_taxno") = taxno AndAlso row("SENT_DATE") >= first AndAlso row("SENT_DATE") < last AndAlso
-                   (Not draftsOnly OrElse Not row("DESCRIPTION").ToString().StartsWith(Failed)) Then result.ImportRow(row)
+            For Each row As DataRow In table.Rows
+                If keep(row) Then result.ImportRow(row)
             Next
         End SyncLock
         Dim ds As New DataSet("Result")
@@ -142,15 +147,7 @@ Public Class XmlDataServiceCO
     End Function
 
     Public Function GetResultMsgError(reference As String) As DataSet Implements IXmlDataServiceCO.GetResultMsgError
-        Dim result = Errors.Clone()
-        SyncLock Lock
-            For Each row As DataRow In Errors.Rows
-                If row("invh_run_auto").ToString() = reference Then result.ImportRow(row)
-            Next
-        End SyncLock
-        Dim ds As New DataSet("Result")
-        ds.Tables.Add(result)
-        Return ds
+        Return Selected(Errors, Function(row) row("invh_run_auto").ToString() = reference)
     End Function
 End Class
 
