@@ -60,8 +60,8 @@ Public Class BackgroundWorker
     ' Map it so that it fires on the calling thread.
     Private Sub BackgroundWorker_ProgressChanged(sender As Object, e As VS2005.ProgressChangedEventArgs) Handles MyBase.ProgressChanged
         If ProgressChangedEvent IsNot Nothing Then
-            ' Calling ProgressChangedEventArgs with null sets userState to null.
-            ProcessDelegate(ProgressChangedEvent, Me, New ProgressChangedEventArgs(e.ProgressPercentage, Nothing))
+            ' The user state is passed on with the percentage.
+            ProcessDelegate(ProgressChangedEvent, Me, New ProgressChangedEventArgs(e.ProgressPercentage, e.userState))
         End If
     End Sub
 

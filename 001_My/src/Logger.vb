@@ -76,23 +76,22 @@ Public Class Logger
     ''' <param name="info">This is the object to write</param>
     ''' <remarks></remarks>
     Private Sub Info(ByVal info)
-        Dim LogDirInfo As New DirectoryInfo(LogDirectory)
+        Dim LogDirInfo As New DirectoryInfo(If(LogDirectory = "", ".", LogDirectory))
         Dim Filename As String = LogFullFilename
         'Check for the existence of the logfile
         If File.Exists(Filename) Then
             Try
-                Dim LogFile As New FileStream(Filename, FileMode.Append, FileAccess.Write)
-                Dim LogStream As New StreamWriter(LogFile)
-                'Write the info of the file
-                LogStream.WriteLine(DateTime.Now & ControlChars.Tab & info.ToString())
-                LogStream.Close()
-                LogFile.Close()
+                Using LogFile As New FileStream(Filename, FileMode.Append, FileAccess.Write)
+                    Dim LogStream As New StreamWriter(LogFile)
+                    'Write the info of the file
+                    LogStream.WriteLine(DateTime.Now & ControlChars.Tab & info.ToString())
+                    LogStream.Close()
+                    LogFile.Close()
+                End Using
+                ' A log file that cannot be written cannot take that failure either, so it is dropped.
             Catch dEx As DirectoryNotFoundException
-                Write(dEx)
             Catch fEx As FileNotFoundException
-                Write(fEx)
             Catch ex As Exception
-                Write(ex)
             End Try
         Else
             '************************************************************
@@ -102,18 +101,16 @@ Public Class Logger
                 ' Creates the whole directory path; it does nothing if the directory already
                 ' exists.
                 LogDirInfo = Directory.CreateDirectory(LogDirInfo.FullName)
-                Dim LogFile As FileStream = File.Create(Filename)
-                Dim LogStream As New StreamWriter(LogFile)
-                'Write the info of the file
-                LogStream.WriteLine(DateTime.Now & ControlChars.Tab & info.ToString())
-                LogStream.Close()
-                LogFile.Close()
+                Using LogFile As FileStream = File.Create(Filename)
+                    Dim LogStream As New StreamWriter(LogFile)
+                    'Write the info of the file
+                    LogStream.WriteLine(DateTime.Now & ControlChars.Tab & info.ToString())
+                    LogStream.Close()
+                    LogFile.Close()
+                End Using
             Catch fENotFoundException As FileNotFoundException
-                Write(fENotFoundException)
             Catch dENotFoundException As DirectoryNotFoundException
-                Write(dENotFoundException)
             Catch ex As Exception
-                Write(ex)
             End Try
         End If
     End Sub
@@ -158,7 +155,7 @@ Public Class Logger
     Public Function Read() As String
         Try
             ' get location of the log
-            Dim LogDirInfo As New DirectoryInfo(LogDirectory)
+            Dim LogDirInfo As New DirectoryInfo(If(LogDirectory = "", ".", LogDirectory))
             Dim Filename As String = LogFullFilename
             Dim Entries As String = ""
 

@@ -13,7 +13,7 @@ Public Class USBToken
     Public Shared Function GetUSBTokenCertificate(ByVal TaxId As String) As X509Certificates.X509Certificate2
         Dim cert As X509Certificates.X509Certificate2 = Nothing
         Dim objCertificate As New Certificate
-        cert = objCertificate.GetCertByTaxId(GlobalConfig.TaxId.ToUpper)
+        cert = objCertificate.GetCertByTaxId(TaxId.ToUpper)
         Try
             Dim hasProvider As Boolean = False
         Catch ex As Exception
@@ -132,6 +132,7 @@ Public Class USBToken
         Catch ex As Exception
             Return ex.Message
         Finally
+            If reader IsNot Nothing Then reader.Close()
             reader = Nothing
             schema = Nothing
         End Try
@@ -140,8 +141,7 @@ Public Class USBToken
     ''' <summary>
     ''' Returns "" when every attachment exists. Otherwise it lists the missing names, e.g. "File
     ''' not found (a.pdf, b.pdf, )." The first child of each AttachDetail is joined directly to
-    ''' XMLPath, so XMLPath needs a trailing separator. Load is outside the Try, so malformed XML
-    ''' throws to the caller.
+    ''' XMLPath, so XMLPath needs a trailing separator. Malformed XML returns its load error.
     ''' </summary>
     Public Shared Function IsAttachFileValidate(ByVal xmlfile As String) As String
         Dim Status As String = ""
@@ -156,8 +156,8 @@ Public Class USBToken
         doc.PreserveWhitespace = False
         ' With no resolver, external DTDs and entities are not fetched.
         doc.XmlResolver = Nothing
-        doc.Load(xmlfile)
         Try
+            doc.Load(xmlfile)
             nodeList = doc.GetElementsByTagName("AttachDetail")
             For Each node In nodeList
                 ' An AttachDetail with no child nodes fails here, and the exception message is

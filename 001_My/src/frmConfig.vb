@@ -92,31 +92,31 @@ Public Class frmConfig : Inherits BaseForm
     Private Sub btnOutboxFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutboxFolder.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 
-            ' Appending "\" and then collapsing "\\" leaves exactly one trailing backslash, so the
-            ' derived paths below can be joined without a separator. For example, "D:\Data"
-            ' becomes "D:\Data\", and a drive root "C:\" stays "C:\".
-            txtXMLFolder.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            ' Trimming and appending "\" leaves exactly one trailing backslash, so the derived
+            ' paths below can be joined without a separator. For example, "D:\Data" becomes
+            ' "D:\Data\", a drive root "C:\" stays "C:\", and a share "\\srv\xml" keeps its "\\".
+            txtXMLFolder.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
 
             ' A derived folder is filled in only when its box is blank, so picking a new XML
             ' folder never overwrites a path already chosen. For example, XML folder "D:\Data\"
             ' gives "D:\Data\Sender\Source\Sent\".
             If txtSentItemFolder.Text.Trim = "" Then
-                txtSentItemFolder.Text = (txtXMLFolder.Text + "Sender\Source\Sent\").Replace("\\", "\")
+                txtSentItemFolder.Text = txtXMLFolder.Text + "Sender\Source\Sent\"
             End If
             If txtLogFolder.Text.Trim = "" Then
-                txtLogFolder.Text = (txtXMLFolder.Text + "Sender\Log\").Replace("\\", "\")
+                txtLogFolder.Text = txtXMLFolder.Text + "Sender\Log\"
             End If
             If txtErrorFolder.Text.Trim = "" Then
-                txtErrorFolder.Text = (txtXMLFolder.Text + "Sender\Source\Error\").Replace("\\", "\")
+                txtErrorFolder.Text = txtXMLFolder.Text + "Sender\Source\Error\"
             End If
             If txtSourceOutbox.Text.Trim = "" Then
-                txtSourceOutbox.Text = (txtXMLFolder.Text + "Sender\Source\Outbox\").Replace("\\", "\")
+                txtSourceOutbox.Text = txtXMLFolder.Text + "Sender\Source\Outbox\"
             End If
             If txtDestOutbox.Text.Trim = "" Then
-                txtDestOutbox.Text = (txtXMLFolder.Text + "Sender\Destination\Outbox\").Replace("\\", "\")
+                txtDestOutbox.Text = txtXMLFolder.Text + "Sender\Destination\Outbox\"
             End If
             If txtDestSent.Text.Trim = "" Then
-                txtDestSent.Text = (txtXMLFolder.Text + "Sender\Destination\Sent\").Replace("\\", "\")
+                txtDestSent.Text = txtXMLFolder.Text + "Sender\Destination\Sent\"
             End If
 
         End If
@@ -124,7 +124,7 @@ Public Class frmConfig : Inherits BaseForm
 
     Private Sub btnInboxFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInboxFolder.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtSentItemFolder.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            txtSentItemFolder.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
         End If
     End Sub
 
@@ -250,31 +250,31 @@ Public Class frmConfig : Inherits BaseForm
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtLogFolder.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            txtLogFolder.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
         End If
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtErrorFolder.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            txtErrorFolder.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
         End If
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtSourceOutbox.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            txtSourceOutbox.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
         End If
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtDestOutbox.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            txtDestOutbox.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
         End If
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtDestSent.Text = (FolderBrowserDialog1.SelectedPath + "\").Replace("\\", "\")
+            txtDestSent.Text = FolderBrowserDialog1.SelectedPath.TrimEnd("\"c) + "\"
         End If
     End Sub
 

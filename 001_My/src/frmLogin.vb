@@ -63,6 +63,8 @@ Public Class frmLogin
     Private _CancelLogin As Boolean = False
     Private _ErrMsg As String = ""
     Private Sub Login()
+        ' A run that is still busy, even one the Cancel button gave up on, must end first.
+        If WebServiceBackgroundWorker.IsBusy Then Exit Sub
         _ErrMsg = ""
         If txtUsername.Text = "" Then
             MsgBox("กรุณาใส่ รหัสบัตรผู้นำเข้า - ส่งออก " & vbCrLf & "  หรือ รหัสบัตรผู้รับมอบอำนาจ  ให้เรียบร้อยก่อน", MsgBoxStyle.Exclamation, "Log in")

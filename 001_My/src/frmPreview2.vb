@@ -394,8 +394,8 @@ Public Class frmPreview2
 
     ''' <summary>
     ''' The value is expected as yyyyMMdd. A year below 1900 gets 543 added, so a year field of 1500
-    ''' becomes 2043. Nothing, DBNull, a length other than 8 or an unparsable date give "". A
-    ''' non-numeric year throws out of CLng before the Try. Parsing and the "d/M/yyyy" output use
+    ''' becomes 2043. Nothing, DBNull, a length other than 8, a non-numeric year or an unparsable
+    ''' date give "". Parsing and the "d/M/yyyy" output use
     ''' the current culture, so the day/month order and the calendar come from it.
     ''' </summary>
     Private Function GetDate(ByVal obj As Object) As String
@@ -407,11 +407,11 @@ Public Class frmPreview2
                 y = str_date.Substring(0, 4)
                 m = str_date.Substring(4, 2)
                 d = str_date.Substring(6, 2)
-                If (CLng(y) < 1900) Then
-                    Dim longYear As Int64 = (CLng(y) + 543)
-                    y = longYear.ToString
-                End If
                 Try
+                    If (CLng(y) < 1900) Then
+                        Dim longYear As Int64 = (CLng(y) + 543)
+                        y = longYear.ToString
+                    End If
                     Dim newDate As Date = Convert.ToDateTime(d & "/" & m & "/" & y)
                     result = newDate.ToString("d/M/yyyy")
                 Catch ex As Exception
@@ -482,6 +482,7 @@ Public Class frmPreview2
         Dim frmEdit As New frmEditValue
         frmEdit.txtXmlValue.Text = value
         frmEdit.ShowDialog()
+        frmEdit.Dispose()
     End Sub
 
     Private Sub frmPreview_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress

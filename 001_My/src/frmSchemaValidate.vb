@@ -50,10 +50,9 @@ Public Class frmSchemaValidate
                 txtMsg.Text = "ค้นพบไฟล์ข้อมูล xml ในโฟลเดอร์ " & txtXmlPath.Text & " ทั้งหมด = " & aryFi.Length.ToString & vbCrLf & _
                     "======================================" & vbCrLf
                 For i As Integer = 0 To aryFi.Length - 1
-                    SourceFile = txtXmlPath.Text & "\" & aryFi(i).Name
-                    ' This collapses the doubled separator when the folder already ends in "\",
-                    ' e.g. "C:\xml\" gives "C:\xml\\a.xml", then "C:\xml\a.xml".
-                    SourceFile = SourceFile.Replace("\\", "\")
+                    ' A folder that already ends in "\" gets no second one, e.g. "C:\xml\" gives
+                    ' "C:\xml\a.xml"; a network path keeps its leading "\\".
+                    SourceFile = txtXmlPath.Text.TrimEnd("\"c) & "\" & aryFi(i).Name
 
                     If IsSchemaValidate(SourceFile) = True Then
                         txtMsg.Text &= aryFi(i).Name & "........... VALID" & vbCrLf
@@ -94,9 +93,6 @@ Public Class frmSchemaValidate
             Return False
         End If
 
-        Dim SchemaFile As String = GetFormName(xmlfile)
-        Dim SchemaFileFullPath As String = SchemaUrl & SchemaFile & ".xsd"
-
         Dim sc As System.Xml.Schema.XmlSchema
 
         ' Set the ValidationType to Schema.
@@ -104,6 +100,9 @@ Public Class frmSchemaValidate
         readerSettings.ValidationType = ValidationType.Schema
 
         Try
+            ' A file that is not well-formed XML fails here and is reported invalid.
+            Dim SchemaFile As String = GetFormName(xmlfile)
+            Dim SchemaFileFullPath As String = SchemaUrl & SchemaFile & ".xsd"
             ' Add the schema to the collection.
             sc = readerSettings.Schemas.Add(SchemaFileFullPath, SchemaFileFullPath)
             reader = System.Xml.XmlReader.Create(xmlfile, readerSettings)
@@ -116,6 +115,7 @@ Public Class frmSchemaValidate
             reader.Close()
             myResult = True
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             reader = Nothing
             sc = Nothing
             myResult = False

@@ -8,7 +8,7 @@ Imports System.ComponentModel
 Public Class frmUploadXML
     Public total_file As Integer = 0
     Dim cert As New Certificate
-    Dim mycert As New Chilkat.Cert
+    Dim mycert As Chilkat.Cert = Nothing
     Dim Log As Logger
     Dim TotalXmlFileUploaded As Integer = 0
     Dim _hasFinished As Boolean = False
@@ -59,7 +59,7 @@ Public Class frmUploadXML
             Dim O As String = ""
             ' Takes the first certificate in the current user store whose subject OU and issuer O
             ' are both non-empty and whose derived tax ID equals GlobalConfig.TaxId in upper case.
-            ' If none matches, mycert keeps its initial empty instance.
+            ' If none matches, mycert stays Nothing.
             For i As Integer = 0 To certStore.NumCertificates - 1
                 OU = certStore.GetCertificate(i).SubjectOU
                 O = certStore.GetCertificate(i).IssuerO
@@ -78,6 +78,7 @@ Public Class frmUploadXML
             ' confirmation.
             _isCloseNoConfirm = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
 
         Finally
             Me.Cursor = Cursors.Default
@@ -96,16 +97,19 @@ Public Class frmUploadXML
             ' and is case-sensitive.
             If Not GetAndSignPDFFile(GlobalConfig.LogDestPath & XmlFiles(i).Replace(".xml", ".signed.xml")) Then
                 TotalError = TotalError + 1
-                GridData.Rows(XmlRows(i)).Cells(2).Value = "Error"
-                GridData.Rows(XmlRows(i)).DefaultCellStyle.ForeColor = Color.Red
+                SetRow(XmlRows(i), "Error", True)
                 Try
                     File.Move(GlobalConfig.LogTargetSentPath & XmlFiles(i), GlobalConfig.LogTargetErrorPath & XmlFiles(i))
                 Catch ex As Exception
 
                 End Try
             Else
-                UploadSignXMLFile(GlobalConfig.LogDestPath & XmlFiles(i).Replace(".xml", ".signed.xml"))
-                GridData.Rows(XmlRows(i)).Cells(2).Value = "Success"
+                ' A failed upload has already been counted as an error.
+                If UploadSignXMLFile(GlobalConfig.LogDestPath & XmlFiles(i).Replace(".xml", ".signed.xml")) Then
+                    SetRow(XmlRows(i), "Success", False)
+                Else
+                    SetRow(XmlRows(i), "Error", True)
+                End If
             End If
         Next
     End Sub
@@ -125,21 +129,19 @@ Public Class frmUploadXML
             If attach_file = "" Then
                 schema = USBToken.IsSchemaValidate(GlobalConfig.XMLPath & row.Cells(1).Value)
                 If schema = "" Then
-                    row.Cells(2).Value = "OK: File attach, Schema valid."
+                    SetRow(row.Index, "OK: File attach, Schema valid.", False)
                     XmlFiles.Add(row.Cells(1).Value)
                     XmlRows.Add(row.Index)
                     i = i + 1
                 Else
-                    row.Cells(2).Value = "Error: " & schema & ", File attach valid."
-                    row.DefaultCellStyle.ForeColor = Color.Red
+                    SetRow(row.Index, "Error: " & schema & ", File attach valid.", True)
                     TotalError = TotalError + 1
                     res = False
                 End If
             Else
                 ' The message must be at least 4 characters or Substring throws. For example
                 ' "abcdefgh" is shown as "abcd)".
-                row.Cells(2).Value = "Error: " & attach_file.Substring(0, attach_file.Length - 4) & ")"
-                row.DefaultCellStyle.ForeColor = Color.Red
+                SetRow(row.Index, "Error: " & attach_file.Substring(0, attach_file.Length - 4) & ")", True)
                 TotalError = TotalError + 1
                 res = False
             End If
@@ -220,7 +222,7 @@ Public Class frmUploadXML
                 MsgBox("Crypt component unlock failed")
                 Return ""
             End If
-            If cert Is Nothing Then
+            If mycert Is Nothing Then
                 MsgBox("ไม่พบ Digital Certificate ที่ต้องการใช้งาน", MsgBoxStyle.Critical, "กรุณาตรวจสอบความถูกต้องอีกครั้ง")
                 Return ""
             End If
@@ -331,7 +333,9 @@ Public Class frmUploadXML
                 ' empties both lists gathered so far and makes the result False.
                 If IsInsideFolder(XMLPath, path) AndAlso System.IO.File.Exists(path) AndAlso fi.Length / 1000000.0 <= 4.0 Then
                     pdfFiles.Add(path)
-                    pdfSignFiles.Add(SignPDFFile(path))
+                    ' A signature that could not be made leaves no file to upload.
+                    Dim signature As String = SignPDFFile(path)
+                    If signature <> "" Then pdfSignFiles.Add(signature)
                 Else
                     Dim msg As String = ""
                     If Not fi.Exists Then
@@ -444,6 +448,18 @@ Public Class frmUploadXML
             Me.lblStatus.Text = [text]
         End If
     End Sub
+    Delegate Sub SetRowCallback(ByVal index As Integer, ByVal [text] As String, ByVal isError As Boolean)
+    ''' <summary>
+    ''' Writes a row's status, red for an error, on the UI thread like SetText.
+    ''' </summary>
+    Private Sub SetRow(ByVal index As Integer, ByVal [text] As String, ByVal isError As Boolean)
+        If Me.GridData.InvokeRequired Then
+            Me.Invoke(New SetRowCallback(AddressOf SetRow), New Object() {index, [text], isError})
+        Else
+            GridData.Rows(index).Cells(2).Value = [text]
+            If isError Then GridData.Rows(index).DefaultCellStyle.ForeColor = Color.Red
+        End If
+    End Sub
     Private Sub BgWalker_DoWork(ByVal sender As System.Object, ByVal e As DoWorkEventArgs) Handles BgWalker.DoWork
         Dim res As Boolean = True
         res = CheckXmlSchema()
@@ -461,12 +477,15 @@ Public Class frmUploadXML
     Private Sub BgWalker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles BgWalker.RunWorkerCompleted
         picLoading.Visible = False
         lblStatus.Text = "ส่งไฟล์เสร็จเรียบร้อยแล้ว"
+        If e.Error IsNot Nothing Then lblStatus.Text = "Error: " & e.Error.Message
         lblOK.Text = TotalOK
         lblError.Text = TotalError
         For Each row As DataGridViewRow In GridData.Rows
             Log.Write(row.Cells(1).Value & ControlChars.Tab & row.Cells(2).Value)
         Next
-        If TotalError > 0 Then
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Critical, "Error")
+        ElseIf TotalError > 0 Then
             If TotalOK > 0 Then
                 MsgBox("ทำงานเสร็จเรียบร้อยแล้ว จำนวนที่ส่งได้ = " & TotalOK.ToString & " รายการ " & "/ส่งไม่ได้ = " & TotalError.ToString & " รายการ", MsgBoxStyle.Exclamation, "")
             Else

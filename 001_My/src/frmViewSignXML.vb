@@ -18,7 +18,7 @@ Public Class frmViewSignXML
         If VerifyXmlFile(txtXmlFile.Text) Then
             Dim myCert As New Certificate
             myCert.SignedXMLInfo(txtXmlFile.Text)
-            If Not myCert Is Nothing Then
+            If myCert.SerialNumber <> "" Then
                 txtcertInfo.Text = "Serial number: " & myCert.SerialNumber & vbCrLf & myCert.Subject
             Else
                 MsgBox("Not found certificate information in signed xml file!", MsgBoxStyle.Exclamation, "Not found certificate")
@@ -48,7 +48,11 @@ Public Class frmViewSignXML
         Dim nodeList As XmlNodeList = xmlDocument.GetElementsByTagName("Signature")
         If nodeList.Count = 0 Then Return False
         xmlSignature.LoadXml(CType(nodeList(0), XmlElement))
-        Return xmlSignature.CheckSignature
+        ' The signature must have been made with the company's token certificate, not with a key
+        ' that the file carries.
+        Dim token As X509Certificates.X509Certificate2 = USBToken.GetUSBTokenCertificate(GlobalConfig.TaxId)
+        If token Is Nothing Then Return False
+        Return xmlSignature.CheckSignature(token, True)
     End Function
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
@@ -63,11 +67,13 @@ Public Class frmViewSignXML
         Dim c14Transform As Xml.XmlDsigC14NTransform = Nothing
         Dim keyInfo As Xml.KeyInfo
         Dim xmlReference As Xml.Reference
-        myCert = USBToken.GetUSBTokenCertificate("3011418390")
+        myCert = USBToken.GetUSBTokenCertificate(GlobalConfig.TaxId)
         If myCert Is Nothing Then
             MsgBox("ไม่พบข้อมูล Certificate จาก USB Token!" & vbCrLf & vbCrLf & "กรุณาปฏิบัติตามขั้นตอนดังนี้:" & vbCrLf & "==========================================" & vbCrLf & "1) เสียบ USB Token ในช่องเสียบ usb และดับเบิ้ลคลิกที่ไฟล์ AKeyPwd.exe เพื่อรันโปรแกรม" & vbCrLf & "2) จากนั้นใส่รหัสผ่าน ให้เรียบร้อยก่อนใช้งาน" & vbCrLf & "3) จากนั้นทำการส่งข้อมูลใหม่อีกครั้ง", MsgBoxStyle.Exclamation, "Error - USB Token Not Ready")
             Exit Sub
         End If
+        ' The signature is made with the token certificate's own key.
+        Key = myCert.PrivateKey
 
         If FileName Is Nothing Then Throw New ArgumentNullException("FileName")
         If SignedFileName Is Nothing Then Throw New ArgumentNullException("SignedFileName")
@@ -79,6 +85,7 @@ Public Class frmViewSignXML
         Dim xmlReader As New XmlTextReader(FileName)
         xmlReader.XmlResolver = Nothing
         xmlDocument.Load(xmlReader)
+        xmlReader.Close()
         ' Create a SignedXml object.
         xmlSignature = New Security.Cryptography.Xml.SignedXml(xmlDocument)
         ' Add the key to the SignedXml document.

@@ -83,7 +83,7 @@ Public Class frmXMLDraft
 
         Dim _webservice As New BackgroundWorkerService.XmlDataServiceCO
         Try
-            dSet = _webservice.LoadDraftListAll(Company_Code, GetYMDDate(dtpDate.Value), GetYMDDate(dtpDate.Value.AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
+            dSet = _webservice.LoadDraftListAll(Company_Code, GetYMDDate(New Date(Year, Month, Day)), GetYMDDate(New Date(Year, Month, Day).AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
         Catch ex As Exception
             ' Status 3 tells RunWorkerCompleted to show the connection-failure message rather than
             ' the plain cancelled text.
@@ -182,6 +182,7 @@ Public Class frmXMLDraft
             Else
                 Me.lblMsg.Text = "สถานะ: Remote Task threw an exception "
                 Me.lblMsg.Text = e.Error.Message
+                MessageBox.Show(e.Error.Message)
             End If
 
             Me.ProgressBar.Value = 0
@@ -223,6 +224,7 @@ Public Class frmXMLDraft
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         
     End Sub

@@ -19,14 +19,14 @@ Public Class frmXMLFileCreated
     Private isRefreshGrid As Boolean = False
 
     ''' <summary>
-    ''' The hashtable is only stored; any exception from Show is swallowed, so a failed open leaves
-    ''' no message.
+    ''' The hashtable is only stored; an exception from Show is shown in a message.
     ''' </summary>
     Public Overrides Sub ShowForm(ByVal hashtable As System.Collections.Hashtable)
         Try
             m_hashTable = hashtable
             Me.Show()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -70,7 +70,7 @@ Public Class frmXMLFileTransfer
         Dim ServiceClient As New BackgroundWorkerService.XmlDataServiceCO
         Try
             ' The range runs from the chosen day to the next day, both as yyyyMMdd strings.
-            ds = ServiceClient.LoadHeaderListAll(Taxno, GetYMDDate(dtpDate.Value), GetYMDDate(dtpDate.Value.AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
+            ds = ServiceClient.LoadHeaderListAll(Taxno, GetYMDDate(New Date(Year, Month, Day)), GetYMDDate(New Date(Year, Month, Day).AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
         Catch ex As Exception
             ' Any failure of the call is reported as a cancellation, which RunWorkerCompleted
             ' treats as a connection error.
@@ -184,7 +184,7 @@ Public Class frmXMLFileTransfer
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub

@@ -14,13 +14,20 @@ Public Class ConfigTests
             screen.btnSave.PerformClick()
             Assert.True(Pump(Function() dialogs.All().Contains("กรุณากำหนดชื่อโฟลเดอร์ให้ครบทุกช่องก่อนบันทึกข้อมูล")), dialogs.All())
 
-            screen.FolderBrowserDialog1.SelectedPath = folder
             dialogs.CloseWhen = Function(f)
                                     If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.Modal Then f.DialogResult = DialogResult.OK
                                     Return False
                                 End Function
+            ' A folder on a network share keeps its leading "\\".
+            screen.FolderBrowserDialog1.SelectedPath = "\\srv\xml"
+            screen.btnOutboxFolder.PerformClick()
+            Assert.Equal("\\srv\xml\Sender\Log\", screen.txtLogFolder.Text)
+            screen.btnClear.PerformClick()
+
+            screen.FolderBrowserDialog1.SelectedPath = folder
             screen.btnOutboxFolder.PerformClick()
             Assert.Equal(folder & "\", screen.txtXMLFolder.Text)
+            Assert.Equal(folder & "\Sender\Log\", screen.txtLogFolder.Text)
             Assert.Equal(folder & "\Sender\Destination\Sent\", screen.txtDestSent.Text)
 
             screen.btnSave.PerformClick()
@@ -39,7 +46,8 @@ Public Class SchemaTests
     Public Sub ValidatesTheFolderAgainstTheSchemas()
         Using dialogs As New Dialogs
             Assert.True(SignIn("demo", "demo123", dialogs), dialogs.All())
-            MakeXmlFolder("form1_ok.xml", "form1_invalid.xml")
+            Dim folder As String = MakeXmlFolder("form1_ok.xml", "form1_invalid.xml")
+            File.WriteAllText(folder & "broken.xml", "<FORM1>")
             Dim valid As String = "", invalid As String = ""
             dialogs.CloseWhen = Function(f)
                                     If Not TypeOf f Is frmSchemaValidate Then Return False
@@ -53,7 +61,7 @@ Public Class SchemaTests
             Dim screen As New frmConfig
             screen.ShowForm(Nothing)
             screen.Button2.PerformClick()
-            Assert.Equal({"1", "1"}, {valid, invalid})
+            Assert.Equal({"1", "2"}, {valid, invalid})
             Assert.True(screen.CanFocus)
             Assert.Contains("form1_invalid.xml", dialogs.All())
             screen.Close()
@@ -76,6 +84,7 @@ Public Class SignatureTests
     <Fact>
     Public Sub SignedFileVerifiesAndNamesItsSigner()
         Dim folder As String = MakeXmlFolder("form4_ok.xml")
+        GlobalConfig.TaxId = "0105551234567"
         Dim cert As New Certificate
         Dim token As Security.Cryptography.X509Certificates.X509Certificate2 = cert.GetCertByTaxId("0105551234567")
         Assert.True(cert.SignXmlFile(folder & "form4_ok.xml", folder & "signed.xml"))
@@ -88,6 +97,24 @@ Public Class SignatureTests
         File.WriteAllText(folder & "spoilt.xml", File.ReadAllText(folder & "signed.xml").Replace("INV-002", "INV-003"))
         Assert.False(view.VerifyXmlFile(folder & "spoilt.xml"))
         Assert.False(view.VerifyXmlFile(folder & "form4_ok.xml"))
+
+        ' The screen's own signing uses the token's key, whatever key it is handed.
+        view.SignXmlFile(folder & "form4_ok.xml", folder & "view.xml", New Security.Cryptography.RSACryptoServiceProvider)
+        Assert.True(view.VerifyXmlFile(folder & "view.xml"))
+
+        ' A file signed with another key that it carries itself is not valid.
+        Dim forged As New Xml.XmlDocument With {.PreserveWhitespace = True}
+        forged.Load(folder & "form4_ok.xml")
+        Dim key As New Security.Cryptography.RSACryptoServiceProvider
+        Dim signer As New Security.Cryptography.Xml.SignedXml(forged) With {.SigningKey = key}
+        Dim reference As New Security.Cryptography.Xml.Reference("")
+        reference.AddTransform(New Security.Cryptography.Xml.XmlDsigEnvelopedSignatureTransform())
+        signer.AddReference(reference)
+        signer.KeyInfo.AddClause(New Security.Cryptography.Xml.RSAKeyValue(key))
+        signer.ComputeSignature()
+        forged.DocumentElement.AppendChild(forged.ImportNode(signer.GetXml(), True))
+        forged.Save(folder & "forged.xml")
+        Assert.False(view.VerifyXmlFile(folder & "forged.xml"))
     End Sub
 End Class
 
@@ -111,6 +138,7 @@ Public Class RuleTests
         Assert.True(GlobalConfig.isValidCert)
         GlobalConfig.TaxId = "0000000000000"
         Assert.False(GlobalConfig.isValidCert)
+        Assert.NotNull(USBToken.GetUSBTokenCertificate("0105551234567"))
     End Sub
 
     <Fact>
@@ -123,6 +151,23 @@ Public Class RuleTests
         Dim lines As String() = log.Read().Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal(2, lines.Length)
         Assert.EndsWith(vbTab & "b.xml" & vbTab & "Error", lines(1))
+
+        ' A log folder that cannot be made loses the line without failing.
+        File.WriteAllText(folder & "taken", "")
+        Dim blocked As New Logger(folder & "taken/")
+        blocked.Write("c.xml")
+        Assert.Equal("", blocked.Read())
+
+        ' With no folder the file is in the current one.
+        Dim current As String = Environment.CurrentDirectory
+        Try
+            Environment.CurrentDirectory = folder
+            Dim here As New Logger()
+            here.Write("d.xml")
+            Assert.EndsWith(vbTab & "d.xml", File.ReadAllText(folder & Date.Now.ToString("yyyyMMdd") & ".log").TrimEnd())
+        Finally
+            Environment.CurrentDirectory = current
+        End Try
     End Sub
 End Class
 

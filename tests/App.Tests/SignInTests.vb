@@ -75,6 +75,25 @@ Public Class SignInTests
     End Sub
 
     <Fact>
+    Public Sub StartingAgainWhileASignInIsStillRunningWaitsForIt()
+        Using dialogs As New Dialogs
+            StartService()
+            Dim login As New frmLogin
+            login.Show()
+            login.txtUsername.Text = "demo"
+            login.txtPassword.Text = "demo123"
+            login.btnStart.PerformClick()
+            login.btnStop.PerformClick()
+            login.btnStart.PerformClick()
+            CallPrivate(login, "txtPassword_KeyDown", login.txtPassword, New KeyEventArgs(Keys.Enter))
+            Assert.True(Pump(Function() Not login.WebServiceBackgroundWorker.IsBusy))
+            Assert.Equal("ยกเลิกการเชื่อมต่อระบบ", login.lblMsg.Text)
+            login.btnStart.PerformClick()
+            Assert.True(Pump(Function() Not login.Visible), dialogs.All())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NoConnectionIsReported()
         Using dialogs As New Dialogs
             StopService()

@@ -3,6 +3,23 @@ Public Class UploadTests
         Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(If(grid.Columns.Count > 4, 4, 1)).Value = file)
     End Function
 
+    ''' <summary>Ticks every listed file and sends them; answers each file's status once the upload has ended.</summary>
+    Private Shared Function SendAll(ByVal screen As frmXMLFileCreated, ByVal dialogs As Dialogs) As Dictionary(Of String, String)
+        For Each r As DataGridViewRow In screen.GridData.Rows
+            r.Cells(0).Value = True
+        Next
+        Dim statuses As New Dictionary(Of String, String)
+        dialogs.CloseWhen = Function(f)
+                                If Not (TypeOf f Is frmUploadXML AndAlso Not CType(f, frmUploadXML).picLoading.Visible AndAlso f.CanFocus) Then Return False
+                                For Each r As DataGridViewRow In CType(f, frmUploadXML).GridData.Rows
+                                    statuses(r.Cells(1).Value) = r.Cells(2).Value
+                                Next
+                                Return True
+                            End Function
+        screen.btnUpload.PerformClick()
+        Return statuses
+    End Function
+
     <Fact>
     Public Sub ListsTheXmlFolder()
         Using dialogs As New Dialogs
@@ -25,21 +42,9 @@ Public Class UploadTests
             Dim folder As String = MakeXmlFolder("form4_noattach.xml", "form4_ok.xml", "invoice1.pdf")
             Dim screen As New frmXMLFileCreated
             screen.ShowForm(Nothing)
-            For Each r As DataGridViewRow In screen.GridData.Rows
-                r.Cells(0).Value = True
-            Next
-            Dim statuses As New Dictionary(Of String, String)
-            Dim finished = Function() dialogs.All().Contains("ทำงานเสร็จเรียบร้อยแล้ว จำนวนที่ส่งได้ = 1 รายการ /ส่งไม่ได้ = 1 รายการ")
-            dialogs.CloseWhen = Function(f)
-                                    If Not (TypeOf f Is frmUploadXML AndAlso finished()) Then Return False
-                                    For Each r As DataGridViewRow In CType(f, frmUploadXML).GridData.Rows
-                                        statuses(r.Cells(1).Value) = r.Cells(2).Value
-                                    Next
-                                    Return True
-                                End Function
-            screen.btnUpload.PerformClick()
+            Dim statuses As Dictionary(Of String, String) = SendAll(screen, dialogs)
 
-            Assert.True(finished(), dialogs.All())
+            Assert.Contains("ทำงานเสร็จเรียบร้อยแล้ว จำนวนที่ส่งได้ = 1 รายการ /ส่งไม่ได้ = 1 รายการ", dialogs.All())
             Assert.StartsWith("Error: File not found (missing.pdf", statuses("form4_noattach.xml"))
             Assert.Equal("Success", statuses("form4_ok.xml"))
             Assert.Contains("Crypt component unlock failed", dialogs.All())
@@ -55,6 +60,36 @@ Public Class UploadTests
             Dim today As String = Date.Today.ToString("yyyyMMdd")
             Dim sent As DataTable = New BackgroundWorkerService.XmlDataServiceCO().LoadHeaderListAll(GlobalConfig.TaxId, today, Date.Today.AddDays(1).ToString("yyyyMMdd"), "demo", "demo123").Tables(0)
             Assert.Contains(sent.Rows.Cast(Of DataRow), Function(r) r("Invoice_No") = "INV-001, INV-002" AndAlso r("DESCRIPTION") = "ผ่านการตรวจสอบ")
+            screen.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FilesThatFailWhileSendingShowTheirErrorOnTheirRow()
+        Using dialogs As New Dialogs
+            Assert.True(SignIn("demo", "demo123", dialogs), dialogs.All())
+            Dim folder As String = MakeXmlFolder("form1_ok.xml")
+            ' A file of 10 MB is signed but not sent.
+            File.WriteAllText(folder & "big.xml", File.ReadAllText(folder & "form1_ok.xml").Replace("<card_id>", "<!--" & New String("x"c, 10000000) & "--><card_id>"))
+            File.Copy(folder & "form1_ok.xml", folder & "late.xml")
+            Dim screen As New frmXMLFileCreated
+            screen.ShowForm(Nothing)
+            ' A listed file that is no longer well-formed when it is sent.
+            File.WriteAllText(folder & "late.xml", "<FORM1>")
+            ' The grid may only be touched on the thread that made it.
+            Dim checked As Boolean = Control.CheckForIllegalCrossThreadCalls
+            Control.CheckForIllegalCrossThreadCalls = True
+            Dim statuses As Dictionary(Of String, String)
+            Try
+                statuses = SendAll(screen, dialogs)
+            Finally
+                Control.CheckForIllegalCrossThreadCalls = checked
+            End Try
+
+            Assert.Contains("จำนวนที่ส่งได้ = 1 รายการ /ส่งไม่ได้ = 2 รายการ", dialogs.All())
+            Assert.Equal("Success", statuses("form1_ok.xml"))
+            Assert.Equal("Error", statuses("big.xml"))
+            Assert.StartsWith("Error: ", statuses("late.xml"))
             screen.Close()
         End Using
     End Sub

@@ -64,7 +64,7 @@ Namespace VS2005
                 Throw New InvalidOperationException("Operation has been cancelled.")
             End If
             If ([Error] Is Nothing = False) Then
-                Throw New InvalidCastException()
+                Throw New System.Reflection.TargetInvocationException([Error])
             End If
         End Sub
 #End Region
