@@ -3,7 +3,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Closes the message boxes (on any thread) that the code under test shows, keeping each one's
-''' caption and text, and any other dialog for which CloseWhen answers True.
+''' caption and text, and any other dialog for which CloseWhen answers True or throws (its error
+''' is kept too).
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
@@ -32,8 +33,15 @@ Public Class Dialogs
                 Seen.Add(f.Text & vbLf & text.GetValue(f))
             End SyncLock
             f.Close()
-        ElseIf CloseWhen(f) Then
-            f.Close()
+        Else
+            Try
+                If CloseWhen(f) Then f.Close()
+            Catch ex As Exception
+                SyncLock Seen
+                    Seen.Add(ex.Message)
+                End SyncLock
+                f.Close()
+            End Try
         End If
     End Sub
 
