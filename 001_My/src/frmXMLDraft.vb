@@ -77,13 +77,14 @@ Public Class frmXMLDraft
         Dim Month As Integer = CInt(args(2).ToString())
         Dim Year As Integer = CInt(args(3).ToString())
         Dim Company_Code As String = args(4).ToString()
+        Dim chosen As New Date(Year, Month, Day)
         e.Result = Nothing
 
         Dim dSet As DataSet = Nothing
 
         Dim _webservice As New BackgroundWorkerService.XmlDataServiceCO
         Try
-            dSet = _webservice.LoadDraftListAll(Company_Code, GetYMDDate(New Date(Year, Month, Day)), GetYMDDate(New Date(Year, Month, Day).AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
+            dSet = _webservice.LoadDraftListAll(Company_Code, GetYMDDate(chosen), GetYMDDate(chosen.AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
         Catch ex As Exception
             ' Status 3 tells RunWorkerCompleted to show the connection-failure message rather than
             ' the plain cancelled text.

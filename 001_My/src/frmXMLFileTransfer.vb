@@ -64,13 +64,14 @@ Public Class frmXMLFileTransfer
         Dim Month As Integer = arguments(2).ToString()
         Dim Year As Integer = arguments(3).ToString()
         Dim Taxno As String = arguments(4).ToString()
+        Dim chosen As New Date(Year, Month, Day)
         e.Result = Nothing
 
         Dim ds As DataSet = Nothing
         Dim ServiceClient As New BackgroundWorkerService.XmlDataServiceCO
         Try
             ' The range runs from the chosen day to the next day, both as yyyyMMdd strings.
-            ds = ServiceClient.LoadHeaderListAll(Taxno, GetYMDDate(New Date(Year, Month, Day)), GetYMDDate(New Date(Year, Month, Day).AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
+            ds = ServiceClient.LoadHeaderListAll(Taxno, GetYMDDate(chosen), GetYMDDate(chosen.AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
         Catch ex As Exception
             ' Any failure of the call is reported as a cancellation, which RunWorkerCompleted
             ' treats as a connection error.

@@ -79,9 +79,7 @@ Public Class SignInTests
         Using dialogs As New Dialogs
             StartService()
             Dim login As New frmLogin
-            login.Show()
-            login.txtUsername.Text = "demo"
-            login.txtPassword.Text = "demo123"
+            Fill(login, "demo", "demo123")
             login.btnStart.PerformClick()
             login.btnStop.PerformClick()
             login.btnStart.PerformClick()
@@ -98,9 +96,7 @@ Public Class SignInTests
         Using dialogs As New Dialogs
             StopService()
             Dim login As New frmLogin
-            login.Show()
-            login.txtUsername.Text = "demo"
-            login.txtPassword.Text = "demo123"
+            Fill(login, "demo", "demo123")
             login.btnStart.PerformClick()
             Assert.True(Pump(Function() dialogs.All().Contains("ไม่สามารถเชื่อมต่อระบบได้!")), dialogs.All())
             Assert.True(login.Visible)

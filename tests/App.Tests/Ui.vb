@@ -112,9 +112,7 @@ Public Module Ui
     Public Function SignIn(ByVal user As String, ByVal password As String, Optional ByVal dialogs As Dialogs = Nothing, Optional ByVal login As frmLogin = Nothing) As Boolean
         If login Is Nothing Then login = New frmLogin
         StartService()
-        login.Show()
-        login.txtUsername.Text = user
-        login.txtPassword.Text = password
+        Fill(login, user, password)
         login.txtPassword.Focus()
         login.GetType().GetMethod("txtPassword_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(login, {login.txtPassword, New KeyEventArgs(Keys.Enter)})
         Dim seen As Integer = If(dialogs Is Nothing, 0, dialogs.Count())
@@ -122,6 +120,13 @@ Public Module Ui
         Pump(Function() Not login.Visible OrElse (dialogs IsNot Nothing AndAlso dialogs.Count() > seen), 3)
         Return Not login.Visible
     End Function
+
+    ''' <summary>Shows the login window with the user and password typed in.</summary>
+    Public Sub Fill(ByVal login As frmLogin, ByVal user As String, ByVal password As String)
+        login.Show()
+        login.txtUsername.Text = user
+        login.txtPassword.Text = password
+    End Sub
 
     Public Function MainWindow() As frmMain
         Return Application.OpenForms.OfType(Of frmMain).Single()
