@@ -99,7 +99,7 @@ Public Class ProxyTests
     End Sub
 
     ''' <summary>Sends every request, loopback too, to the refusing proxy.</summary>
-    Private Class RefusingProxy
+    Friend Class RefusingProxy
         Implements IWebProxy
         Public Address As Uri
         Public Property Credentials As ICredentials Implements IWebProxy.Credentials
