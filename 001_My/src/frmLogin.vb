@@ -87,7 +87,7 @@ Public Class frmLogin
         WebServiceBackgroundWorker.RunWorkerAsync(New Object() {1000, txtUsername.Text, txtPassword.Text})
         btnStop.Visible = True
         RemoteStatusTimer.Enabled = True
-        _UserLogStatus = 0
+        _UserLogStatus = LoginStatus.None
         _CancelLogin = False
     End Sub
 
@@ -101,7 +101,7 @@ Public Class frmLogin
         WebServiceBackgroundWorker.CancelAsync()
         lblMsg.Text = "ยกเลิกการเชื่อมต่อระบบ"
         Me.RemoteStatusTimer.Enabled = False
-        _UserLogStatus = 0
+        _UserLogStatus = LoginStatus.None
         _CancelLogin = True
     End Sub
 
@@ -121,9 +121,9 @@ Public Class frmLogin
         Try
             dt = UploadService.RegLoginXmlDSCO(username, password)
         Catch ex As Exception
-            ' Status 3 together with e.Cancel makes RunWorkerCompleted take the Cancelled branch,
-            ' where it reports a connection error rather than reading e.Result.
-            _UserLogStatus = 3
+            ' LoginStatus.Cancel together with e.Cancel makes RunWorkerCompleted take the Cancelled
+            ' branch, where it reports a connection error rather than reading e.Result.
+            _UserLogStatus = LoginStatus.Cancel
             worker.CancelAsync()
             e.Cancel = True
             _ErrMsg = vbCrLf & "=============================" & vbCrLf & ex.Message
@@ -156,12 +156,12 @@ Public Class frmLogin
 
         If e.Cancelled = True Then
 
-            ' Status 3 without a user cancel means the service call itself failed, which is told
-            ' apart from a Cancel click. Setting _CancelLogin here keeps the error box from
+            ' LoginStatus.Cancel without a user cancel means the service call itself failed, which is
+            ' told apart from a Cancel click. Setting _CancelLogin here keeps the error box from
             ' showing twice for one run.
-            If _UserLogStatus = 3 And Not _CancelLogin Then
+            If _UserLogStatus = LoginStatus.Cancel And Not _CancelLogin Then
                 _CancelLogin = True
-                _UserLogStatus = 0
+                _UserLogStatus = LoginStatus.None
                 lblMsg.Text = "ไม่สามารถเชื่อมต่อระบบได้"
                 MsgBox("ไม่สามารถเชื่อมต่อระบบได้!" & vbCrLf & "กรุณาตรวจสอบการเชื่อมต่อเครือข่ายอินเทอร์เน็ตให้เรียบร้อยก่อน" & _ErrMsg, MsgBoxStyle.Exclamation, "Internet connection error")
 

@@ -20,7 +20,7 @@ Public Class frmXMLDraft
 
     Private Sub frmXMLDraft_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _hashTable = Nothing
-        _UserLogStatus = 0
+        _UserLogStatus = LoginStatus.None
         _CancelLogin = False
         Company_TaxNo = GlobalConfig.TaxId
         LoadHeaderListAll()
@@ -45,7 +45,7 @@ Public Class frmXMLDraft
         Me.WebServiceBackgroundWorker.RunWorkerAsync(New Object() {1000, dtpDate.Value.Day, dtpDate.Value.Month, dtpDate.Value.Year, Company_TaxNo})
         Me.RemoteStatusTimer.Enabled = True
 
-        _UserLogStatus = 0
+        _UserLogStatus = LoginStatus.None
         _CancelLogin = False
 
     End Sub
@@ -86,9 +86,9 @@ Public Class frmXMLDraft
         Try
             dSet = _webservice.LoadDraftListAll(Company_Code, GetYMDDate(chosen), GetYMDDate(chosen.AddDays(1)), GlobalConfig.UN, GlobalConfig.PW)
         Catch ex As Exception
-            ' Status 3 tells RunWorkerCompleted to show the connection-failure message rather than
-            ' the plain cancelled text.
-            _UserLogStatus = 3
+            ' LoginStatus.Cancel tells RunWorkerCompleted to show the connection-failure message rather
+            ' than the plain cancelled text.
+            _UserLogStatus = LoginStatus.Cancel
             worker.CancelAsync()
             e.Cancel = True
         End Try
@@ -132,10 +132,10 @@ Public Class frmXMLDraft
         If e.Cancelled Then
             ' _CancelLogin is reset by each LoadHeaderListAll, so the failure dialog appears at
             ' most once per load.
-            If _UserLogStatus = 3 And (Not _CancelLogin) Then
+            If _UserLogStatus = LoginStatus.Cancel And (Not _CancelLogin) Then
 
                 _CancelLogin = True
-                _UserLogStatus = 0
+                _UserLogStatus = LoginStatus.None
                 Me.lblMsg.Text = "สถานะ: ไม่สามารถเชื่อมต่อระบบได้"
                 MsgBox("ไม่สามารถเชื่อมต่อระบบได้!" & vbCrLf & "กรุณาตรวจสอบการเชื่อมต่อเครือข่ายอินเทอร์เน็ตให้เรียบร้อยก่อน")
             Else

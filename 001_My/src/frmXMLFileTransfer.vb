@@ -15,7 +15,7 @@ Public Class frmXMLFileTransfer
         ' Load is raised by the Show call in ShowForm, so this clears the table ShowForm has just
         ' stored.
         _hashTable = Nothing
-        _UserLogStatus = 0
+        _UserLogStatus = LoginStatus.None
         _CancelLogin = False
         Company_TaxNo = GlobalConfig.TaxId
 
