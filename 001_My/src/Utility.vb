@@ -4,7 +4,7 @@ Public Class Utility
         MsgBox("Error:" & vbCrLf & message, MsgBoxStyle.Exclamation, "Error")
     End Sub
 
-    Public Class Confikuration
+    Public Class Configuration
         Public Sub New()
         End Sub
     End Class

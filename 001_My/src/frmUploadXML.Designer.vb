@@ -23,7 +23,7 @@ Partial Class frmUploadXML
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Me.btnClode = New System.Windows.Forms.Button
+        Me.btnClose = New System.Windows.Forms.Button
         Me.picLoading = New System.Windows.Forms.PictureBox
         Me.GridData = New System.Windows.Forms.DataGridView
         Me.Column1 = New System.Windows.Forms.DataGridViewImageColumn
@@ -40,20 +40,20 @@ Partial Class frmUploadXML
         Me.lblOK = New System.Windows.Forms.Label
         Me.lblError = New System.Windows.Forms.Label
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.BgWalker = New System.ComponentModel.BackgroundWorker
+        Me.BgWorker = New System.ComponentModel.BackgroundWorker
         Me.Label2 = New System.Windows.Forms.Label
         CType(Me.picLoading, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.GridData, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'btnClode
+        'btnClose
         '
-        Me.btnClode.Location = New System.Drawing.Point(597, 358)
-        Me.btnClode.Name = "btnClode"
-        Me.btnClode.Size = New System.Drawing.Size(75, 26)
-        Me.btnClode.TabIndex = 0
-        Me.btnClode.Text = "Close"
-        Me.btnClode.UseVisualStyleBackColor = True
+        Me.btnClose.Location = New System.Drawing.Point(597, 358)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(75, 26)
+        Me.btnClose.TabIndex = 0
+        Me.btnClose.Text = "Close"
+        Me.btnClose.UseVisualStyleBackColor = True
         '
         'picLoading
         '
@@ -205,10 +205,10 @@ Partial Class frmUploadXML
         '
         Me.Timer1.Interval = 1000
         '
-        'BgWalker
+        'BgWorker
         '
-        Me.BgWalker.WorkerReportsProgress = True
-        Me.BgWalker.WorkerSupportsCancellation = True
+        Me.BgWorker.WorkerReportsProgress = True
+        Me.BgWorker.WorkerSupportsCancellation = True
         '
         'Label2
         '
@@ -240,7 +240,7 @@ Partial Class frmUploadXML
         Me.Controls.Add(Me.lblStatus)
         Me.Controls.Add(Me.GridData)
         Me.Controls.Add(Me.picLoading)
-        Me.Controls.Add(Me.btnClode)
+        Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.Label1)
         Me.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
@@ -256,7 +256,7 @@ Partial Class frmUploadXML
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents btnClode As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents picLoading As System.Windows.Forms.PictureBox
     Friend WithEvents GridData As System.Windows.Forms.DataGridView
     Friend WithEvents Label1 As System.Windows.Forms.Label
@@ -273,6 +273,6 @@ Partial Class frmUploadXML
     Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents BgWalker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BgWorker As System.ComponentModel.BackgroundWorker
     Friend WithEvents Label2 As System.Windows.Forms.Label
 End Class

@@ -15,7 +15,7 @@ Public Class frmUploadXML
     Public _isCloseNoConfirm As Boolean = False
 
 
-    Private Sub btnClode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClode.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 
@@ -73,7 +73,7 @@ Public Class frmUploadXML
                 End If
 
             Next
-            BgWalker.RunWorkerAsync(1000)
+            BgWorker.RunWorkerAsync(1000)
             ' Set only after the worker starts. If the lookup above throws, closing still asks for
             ' confirmation.
             _isCloseNoConfirm = True
@@ -460,13 +460,13 @@ Public Class frmUploadXML
             If isError Then GridData.Rows(index).DefaultCellStyle.ForeColor = Color.Red
         End If
     End Sub
-    Private Sub BgWalker_DoWork(ByVal sender As System.Object, ByVal e As DoWorkEventArgs) Handles BgWalker.DoWork
+    Private Sub BgWorker_DoWork(ByVal sender As System.Object, ByVal e As DoWorkEventArgs) Handles BgWorker.DoWork
         Dim res As Boolean = True
         res = CheckXmlSchema()
         SignAndUpload()
     End Sub
 
-    Private Sub BgWalker_ProgressChanged(ByVal sender As System.Object, ByVal e As ProgressChangedEventArgs) Handles BgWalker.ProgressChanged
+    Private Sub BgWorker_ProgressChanged(ByVal sender As System.Object, ByVal e As ProgressChangedEventArgs) Handles BgWorker.ProgressChanged
         SetText("SignXML and Upload..." & e.ProgressPercentage.ToString)
         Threading.Thread.Sleep(300)
     End Sub
@@ -474,7 +474,7 @@ Public Class frmUploadXML
     ''' <summary>
     ''' Runs on the UI thread. TotalOK counts uploaded XML files only.
     ''' </summary>
-    Private Sub BgWalker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles BgWalker.RunWorkerCompleted
+    Private Sub BgWorker_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles BgWorker.RunWorkerCompleted
         picLoading.Visible = False
         lblStatus.Text = "ส่งไฟล์เสร็จเรียบร้อยแล้ว"
         If e.Error IsNot Nothing Then lblStatus.Text = "Error: " & e.Error.Message
