@@ -22,7 +22,7 @@ Public Class frmConfig : Inherits BaseForm
     ''' <summary>
     ''' Paths come from GlobalConfig, the values in use now, not freshly from the file.
     ''' </summary>
-    Private Sub frmDBInterfaceConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         txtXMLFolder.Text = GlobalConfig.XMLPath
         txtSentItemFolder.Text = GlobalConfig.LogTargetSentPath

@@ -10,7 +10,7 @@ Public Class frmPreview2
     Public XmlFilename As String = ""
     Private isReload As Boolean = True
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 

@@ -296,11 +296,11 @@ Public Class frmXMLFileCreated
         lblTotalSelected.Text = FileSelected.ToString
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblXMLPath.LinkClicked
+    Private Sub lblXMLPath_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblXMLPath.LinkClicked
         Process.Start("explorer.exe", GlobalConfig.XMLPath)
     End Sub
 
-    Private Sub GridData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridData.CellContentClick
+    Private Sub GridData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridData.CellContentClick
 
         If e.RowIndex >= 0 Then
             ' Column 1 is the view-image column. Cell 6 holds the root name used as FormType.

@@ -202,7 +202,7 @@ Public Class PreviewTests
                                     Return preview IsNot Nothing
                                 End Function
             screen.GridData.CurrentCell = screen.GridData.Rows(0).Cells(1)
-            CallPrivate(screen, "GridData_CellClick", screen.GridData, New DataGridViewCellEventArgs(1, 0))
+            CallPrivate(screen, "GridData_CellContentClick", screen.GridData, New DataGridViewCellEventArgs(1, 0))
             Assert.Equal({"FORM4", folder & "form4_ok.xml"}, {preview.FormType, preview.XmlFilename})
             screen.Close()
         End Using
