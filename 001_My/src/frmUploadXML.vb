@@ -205,8 +205,7 @@ Public Class frmUploadXML
         End Try
     End Function
     Private Function UploadSignXMLFile(ByVal filename As String) As Boolean
-        Dim taxID As String = GlobalConfig.TaxId
-        Return UploadFile(filename, taxID)
+        Return UploadFile(filename, GlobalConfig.TaxId)
     End Function
     ''' <summary>
     ''' Returns "&lt;pdf&gt;.sig" beside the PDF, for example "C:\x\a.pdf" becomes "C:\x\a.pdf.sig".
@@ -387,13 +386,12 @@ Public Class frmUploadXML
         If File.Exists(fileToSign) Then
             Try
                 Try
-                    Dim destFile As String = fileToSign
                     Dim fileSigned As String = GlobalConfig.LogDestPath & Path.GetFileName(fileToSign).Replace(".xml", ".signed.xml")
                     Dim fileSent As String = GlobalConfig.LogTargetSentPath & Path.GetFileName(fileToSign)
                     Dim FI As New System.IO.FileInfo(fileToSign)
                     SetText("SignXML..." & FI.Name & " => " & FI.Name.Replace(".xml", ".signed.xml"))
                     Threading.Thread.Sleep(300)
-                    If cert.SignXmlFile(destFile, fileSigned) Then
+                    If cert.SignXmlFile(fileToSign, fileSigned) Then
                         If File.Exists(fileSent) Then
                             File.Delete(fileSent)
                         End If

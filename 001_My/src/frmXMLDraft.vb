@@ -40,7 +40,7 @@ Public Class frmXMLDraft
 
         ProgressBar.Value = 0
         lblMsg.Text = "สถานะ: กำลังอ่านข้อมูล..."
-        ' The array order must match the unpacking in DoWork. Index 0 is read as UserDB_ID, 1 to 3
+        ' The array order must match the unpacking in DoWork. Index 0 is read as Max, 1 to 3
         ' as the day, month and year of dtpDate, and 4 as the company tax number.
         Me.WebServiceBackgroundWorker.RunWorkerAsync(New Object() {1000, dtpDate.Value.Day, dtpDate.Value.Month, dtpDate.Value.Year, Company_TaxNo})
         Me.RemoteStatusTimer.Enabled = True
@@ -72,10 +72,10 @@ Public Class frmXMLDraft
         Dim worker As BackgroundWorker = DirectCast(sender, BackgroundWorker)
         Dim args() As Object = e.Argument
 
-        Dim UserDB_ID As Integer = CInt(args(0))
-        Dim Day As Integer = CInt(args(1).ToString())
-        Dim Month As Integer = CInt(args(2).ToString())
-        Dim Year As Integer = CInt(args(3).ToString())
+        Dim Max As Integer = CInt(args(0))
+        Dim Day As Integer = CInt(args(1))
+        Dim Month As Integer = CInt(args(2))
+        Dim Year As Integer = CInt(args(3))
         Dim Company_Code As String = args(4).ToString()
         Dim chosen As New Date(Year, Month, Day)
         e.Result = Nothing
@@ -148,8 +148,6 @@ Public Class frmXMLDraft
                 Dim d As DataSet
 
                 Try
-                    d = New DataSet
-
                     d = CType(e.Result, DataSet)
 
 
@@ -209,18 +207,18 @@ Public Class frmXMLDraft
                 ' Only the first returned error row is shown. An empty table falls back to the
                 ' values already in the grid row.
                 If dSet.Tables(0).Rows.Count > 0 Then
-                    Dim strs1 As String
-                    strs1 = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(3).Value.ToString() & vbCrLf
-                    strs1 += dSet.Tables(0).Rows(0)("checking_by_desc").ToString() & vbCrLf
-                    strs1 += "รหัส: " & dSet.Tables(0).Rows(0)("error_code").ToString() & vbCrLf
-                    strs1 += "ผลการตรวจ: " & dSet.Tables(0).Rows(0)("error_message").ToString() & vbCrLf
-                    strs1 += "รายละเอียดการตรวจสอบ: " & dSet.Tables(0).Rows(0)("error_information").ToString() & vbCrLf
-                    MsgBox(strs1, MsgBoxStyle.Information, "สถานะข้อมูลที่ไม่ผ่านการตรวจสอบ")
+                    Dim msg As String
+                    msg = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(3).Value.ToString() & vbCrLf
+                    msg += dSet.Tables(0).Rows(0)("checking_by_desc").ToString() & vbCrLf
+                    msg += "รหัส: " & dSet.Tables(0).Rows(0)("error_code").ToString() & vbCrLf
+                    msg += "ผลการตรวจ: " & dSet.Tables(0).Rows(0)("error_message").ToString() & vbCrLf
+                    msg += "รายละเอียดการตรวจสอบ: " & dSet.Tables(0).Rows(0)("error_information").ToString() & vbCrLf
+                    MsgBox(msg, MsgBoxStyle.Information, "สถานะข้อมูลที่ไม่ผ่านการตรวจสอบ")
                 Else
-                    Dim strs1 As String
-                    strs1 = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(3).Value.ToString() & vbCrLf
-                    strs1 += GridData.Rows(e.RowIndex).Cells(9).Value.ToString() & vbCrLf
-                    MsgBox(strs1, MsgBoxStyle.Information, "สถานะ")
+                    Dim msg As String
+                    msg = "เลขที่อ้างอิง: " & GridData.Rows(e.RowIndex).Cells(3).Value.ToString() & vbCrLf
+                    msg += GridData.Rows(e.RowIndex).Cells(9).Value.ToString() & vbCrLf
+                    MsgBox(msg, MsgBoxStyle.Information, "สถานะ")
                 End If
 
             End If

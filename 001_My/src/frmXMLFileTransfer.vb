@@ -60,9 +60,9 @@ Public Class frmXMLFileTransfer
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
         Dim arguments As Object() = CType(e.Argument, Object())
         Dim Max As Integer = arguments(0)
-        Dim Day As Integer = arguments(1).ToString()
-        Dim Month As Integer = arguments(2).ToString()
-        Dim Year As Integer = arguments(3).ToString()
+        Dim Day As Integer = arguments(1)
+        Dim Month As Integer = arguments(2)
+        Dim Year As Integer = arguments(3)
         Dim Taxno As String = arguments(4).ToString()
         Dim chosen As New Date(Year, Month, Day)
         e.Result = Nothing
@@ -122,8 +122,7 @@ Public Class frmXMLFileTransfer
                 lblMsg.Text = "สถานะ: อ่านข้อมูลเสร็จเรียบร้อยแล้ว"
                 Try
                     ' e.Result is read only here because reading it on a cancelled run throws.
-                    Dim ds As New DataSet
-                    ds = e.Result
+                    Dim ds As DataSet = e.Result
                     GridData.RowsDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                     GridData.RowsDefaultCellStyle.WrapMode = DataGridViewTriState.True
                     GridData.RowTemplate.Height = 70
