@@ -172,7 +172,7 @@ Public Class RuleTests
 End Class
 
 Public Class PreviewTests
-    Private Shared ReadOnly Source As String = Path.Combine(Root, "001_My", "src")
+    Private Shared ReadOnly Source As String = Path.Combine(Root, "App")
 
     <Fact>
     Public Sub EachFormTypeHasATemplateWithEveryPlaceholder()
@@ -212,7 +212,7 @@ End Class
 Public Class StartTests
     <Fact>
     Public Sub ProgramStartsAtTheLoginWindow()
-        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(Root, "001_My", "src", "bin", "Debug", "net48", "App.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True}
+        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(Root, "App", "bin", "Debug", "net48", "App.exe") & """") With {.UseShellExecute = False, .RedirectStandardError = True}
         ' Now and then Mono cannot open the X display just after another client has gone; that
         ' start is tried once more.
         For attempt As Integer = 1 To 2
