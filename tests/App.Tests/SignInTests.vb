@@ -83,17 +83,21 @@ Public Class SignInTests
             Dim silent As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
             silent.Start()
             Dim before As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
-            Net.WebRequest.DefaultWebProxy = New ProxyTests.RefusingProxy With {.Address = New Uri("http://" & silent.LocalEndpoint.ToString())}
             Dim login As New frmLogin
-            Fill(login, "demo", "demo123")
-            login.btnStart.PerformClick()
-            login.btnStop.PerformClick()
-            login.btnStart.PerformClick()
-            CallPrivate(login, "txtPassword_KeyDown", login.txtPassword, New KeyEventArgs(Keys.Enter))
-            Assert.True(login.WebServiceBackgroundWorker.IsBusy)
-            silent.Stop()
-            Assert.True(Pump(Function() Not login.WebServiceBackgroundWorker.IsBusy))
-            Net.WebRequest.DefaultWebProxy = before
+            Try
+                Net.WebRequest.DefaultWebProxy = New ProxyTests.RefusingProxy With {.Address = New Uri("http://" & silent.LocalEndpoint.ToString())}
+                Fill(login, "demo", "demo123")
+                login.btnStart.PerformClick()
+                login.btnStop.PerformClick()
+                login.btnStart.PerformClick()
+                CallPrivate(login, "txtPassword_KeyDown", login.txtPassword, New KeyEventArgs(Keys.Enter))
+                Assert.True(login.WebServiceBackgroundWorker.IsBusy)
+                silent.Stop()
+                Assert.True(Pump(Function() Not login.WebServiceBackgroundWorker.IsBusy))
+            Finally
+                Net.WebRequest.DefaultWebProxy = before
+                silent.Stop()
+            End Try
             Assert.Equal("ยกเลิกการเชื่อมต่อระบบ", login.lblMsg.Text)
             login.btnStart.PerformClick()
             Assert.True(Pump(Function() Not login.Visible), dialogs.All())
